@@ -127,7 +127,6 @@ Module Program
 			w.Write(0)
 			Done(w, 2, 0)
 		End Try
-		w.Flush()
 		Return m.ToArray()
 	End Function
 
@@ -142,7 +141,6 @@ Module Program
 		w.Write(CUShort(status))
 		w.Write(CUShort(0))
 		w.Write(rows)
-		w.Flush()
 	End Sub
 
 End Module
