@@ -73,9 +73,10 @@ Module Program
 	Function Login() As Byte()
 		Dim m As New MemoryStream, w As New BinaryWriter(m)
 		w.Write(CByte(&HAD))
-		w.Write(CUShort(1 + 4 + 1 + 2 * 9 + 4))
+		Const Name = "SqlServer"
+		w.Write(CUShort(1 + 4 + 1 + 2 * Name.Length + 4))
 		w.Write(New Byte() {1, &H74, 0, 0, 4})
-		Text(w, "SqlServer", False)
+		Text(w, Name, False)
 		w.Write(New Byte() {16, 0, 0, 0})
 		Done(w, 0, 0)
 		Return m.ToArray()
@@ -101,11 +102,11 @@ Module Program
 						count += 1
 						w.Write(CByte(&HD1))
 						For i = 0 To r.FieldCount - 1
-							If isInteger(i) Then
-								w.Write(CByte(If(r.IsDBNull(i), 0, 8)))
-								If Not r.IsDBNull(i) Then w.Write(r.GetInt64(i))
-							ElseIf r.IsDBNull(i) Then
-								w.Write(UShort.MaxValue)
+							If r.IsDBNull(i) Then
+								w.Write(If(isInteger(i), New Byte() {0}, New Byte() {255, 255}))
+							ElseIf isInteger(i) Then
+								w.Write(CByte(8))
+								w.Write(r.GetInt64(i))
 							Else
 								Dim value = Encoding.Unicode.GetBytes(r.GetString(i))
 								w.Write(CUShort(value.Length))
