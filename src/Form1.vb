@@ -23,7 +23,7 @@ Public Class Form1
 	Dim m_data As DataTable
 	Private Sub ButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSave.Click
 		m_data = New DataTable("Employees")
-		Dim adapter As New SqlDataAdapter(Query.Text, "DATABASE=northwind;SERVER=localhost;UID=sa;")
+		Dim adapter As New SqlDataAdapter(Query.Text, System.Configuration.ConfigurationManager.ConnectionStrings("northwind").ConnectionString)
 		adapter.Fill(m_data)
 		Dim c As DataColumn
 		For Each c In m_data.Columns
